@@ -300,6 +300,8 @@ Public Class CompMan
     End Sub
 
     Private Sub CalcTotPts()
+        ' Init leaves the tables unbuilt while CompMan.set is missing.
+        If tot Is Nothing Then Exit Sub
         Dim MaxDay = CInt(coDay.SelectedItem)
         If optBestOf.Checked Then
             BestOf(MaxDay)

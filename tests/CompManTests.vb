@@ -46,6 +46,12 @@ Public Class CompManTests
             Assert.True(s.Find(Of RadioButton)("optBestOf").Checked)
             Assert.Equal("90/60/30", s.Find(Of TextBox)("txtFactors").Text)
             Assert.Equal("", s.Find(Of Label)("lblCSVFolder").Text)
+            ' The tables are not built yet: neither the Total tab nor Reset may fail on them.
+            s.Find(Of TabControl)("tbCtrl").SelectedIndex = 1
+            s.Find(Of DataGridView)("dgvTot").Refresh()
+            Assert.False(s.Form.IsDisposed)
+            s.Click("btnReset")
+            Assert.Equal(2, s.Messages.Count)
         End Using
     End Sub
 
