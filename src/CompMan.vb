@@ -192,7 +192,7 @@ Public Class CompMan
         Dim spa1 = "Day" & day.ToString("00")
         ' Column name like "Day03". It is added without a type, so the scores are stored as text.
         Dim col = tot.Columns.Add(spa1)
-        Dim fs As New StreamReader(fi.FullName)
+        Using fs As New StreamReader(fi.FullName)
         Dim ln As String = fs.ReadLine                'Skip headline
         While Not fs.EndOfStream
             ln = fs.ReadLine
@@ -239,7 +239,7 @@ Public Class CompMan
                 End If
             End If
         End While
-        fs.Close()
+        End Using
     End Sub
 
     ''' <summary>
