@@ -193,52 +193,52 @@ Public Class CompMan
         ' Column name like "Day03". It is added without a type, so the scores are stored as text.
         Dim col = tot.Columns.Add(spa1)
         Using fs As New StreamReader(fi.FullName)
-        Dim ln As String = fs.ReadLine                'Skip headline
-        While Not fs.EndOfStream
-            ln = fs.ReadLine
-            ' Reading stops at the first empty line; any lines after it are ignored.
-            If ln = "" Then
-                Exit While
-            Else
-                ' Plain comma split without quote handling, so no field may contain a comma, and
-                ' each line needs at least 11 fields.
-                v = ln.Split(","c)
-                Dim rowDay As DataRow = tbl.NewRow
-                rowDay("Day") = day
-                ' A trailing "*" on the rank is removed so the value fits the Integer Rank column.
-                If v(0).EndsWith("*") Then
-                    v(0) = v(0).Substring(0, v(0).Length - 1)
-                End If
-                rowDay("Rank") = v(0)
-                rowDay("Status") = v(1)
-                rowDay("Pilot") = v(2)
-                rowDay("CN") = v(3)
-                rowDay("RN") = v(4)
-                rowDay("Plane") = v(5)
-                rowDay("Dist") = ToNumber(v(6))
-                rowDay("Time") = v(7)
-                rowDay("Speed") = ToNumber(v(8))
-                rowDay("Penalty") = ToNumber(v(9))
-                rowDay("Score") = ToNumber(v(10))
-                tbl.Rows.Add(rowDay)
-                vv(0) = v(2)
-                vv(1) = v(3)
-                ' A pilot is matched across days by Pilot and CN together; RN is kept from the
-                ' first day the pair appears. A second line for the same pair on one day
-                ' overwrites that day's score.
-                Dim rowTot As DataRow = tot.Rows.Find(vv)
-                If rowTot Is Nothing Then
-                    rowTot = tot.NewRow
-                    rowTot("Pilot") = v(2)
-                    rowTot("CN") = v(3)
-                    rowTot("RN") = v(4)
-                    rowTot(spa1) = ToNumber(v(10))
-                    tot.Rows.Add(rowTot)
+            Dim ln As String = fs.ReadLine                'Skip headline
+            While Not fs.EndOfStream
+                ln = fs.ReadLine
+                ' Reading stops at the first empty line; any lines after it are ignored.
+                If ln = "" Then
+                    Exit While
                 Else
-                    rowTot(spa1) = ToNumber(v(10))
+                    ' Plain comma split without quote handling, so no field may contain a comma, and
+                    ' each line needs at least 11 fields.
+                    v = ln.Split(","c)
+                    Dim rowDay As DataRow = tbl.NewRow
+                    rowDay("Day") = day
+                    ' A trailing "*" on the rank is removed so the value fits the Integer Rank column.
+                    If v(0).EndsWith("*") Then
+                        v(0) = v(0).Substring(0, v(0).Length - 1)
+                    End If
+                    rowDay("Rank") = v(0)
+                    rowDay("Status") = v(1)
+                    rowDay("Pilot") = v(2)
+                    rowDay("CN") = v(3)
+                    rowDay("RN") = v(4)
+                    rowDay("Plane") = v(5)
+                    rowDay("Dist") = ToNumber(v(6))
+                    rowDay("Time") = v(7)
+                    rowDay("Speed") = ToNumber(v(8))
+                    rowDay("Penalty") = ToNumber(v(9))
+                    rowDay("Score") = ToNumber(v(10))
+                    tbl.Rows.Add(rowDay)
+                    vv(0) = v(2)
+                    vv(1) = v(3)
+                    ' A pilot is matched across days by Pilot and CN together; RN is kept from the
+                    ' first day the pair appears. A second line for the same pair on one day
+                    ' overwrites that day's score.
+                    Dim rowTot As DataRow = tot.Rows.Find(vv)
+                    If rowTot Is Nothing Then
+                        rowTot = tot.NewRow
+                        rowTot("Pilot") = v(2)
+                        rowTot("CN") = v(3)
+                        rowTot("RN") = v(4)
+                        rowTot(spa1) = ToNumber(v(10))
+                        tot.Rows.Add(rowTot)
+                    Else
+                        rowTot(spa1) = ToNumber(v(10))
+                    End If
                 End If
-            End If
-        End While
+            End While
         End Using
     End Sub
 
