@@ -106,7 +106,8 @@ Public Class CompMan
         Dim di As New DirectoryInfo(Verz)
         Dim day As Integer
         coDay.Items.Clear()
-        For Each fi As FileInfo In di.GetFiles("DAY*.csv").OrderBy(Function(f) f.Name)
+        ' A CSV folder that is gone reads as one without DAY files.
+        For Each fi As FileInfo In If(di.Exists, di.GetFiles("DAY*.csv"), New FileInfo() {}).OrderBy(Function(f) f.Name)
             ToData(fi)
             ' The day is the text between "DAY" and the extension: "DAY03.csv" gives "03", which
             ' coDay shows and callers read back with CInt.

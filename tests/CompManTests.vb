@@ -57,12 +57,15 @@ Public Class CompManTests
 
     <Fact>
     Public Sub Start_WithoutDayFile_SaysSo()
-        Using s As New Session
-            Settings(s, "Nothing", "Nothing", "Nothing", "Nothing", BestOf50)
-            s.Start()
-            Assert.Equal({"No 'DAYxx.csv' file found!"}, s.Messages)
-            Assert.Empty(s.Find(Of ComboBox)("coDay").Items)
-        End Using
+        ' The working folder without DAY files, then a CSV folder that is gone.
+        For Each gone In {False, True}
+            Using s As New Session
+                Settings(s, If(gone, Path.Combine(s.Work, "gone"), "Nothing"), "Nothing", "Nothing", "Nothing", BestOf50)
+                s.Start()
+                Assert.Equal({"No 'DAYxx.csv' file found!"}, s.Messages)
+                Assert.Empty(s.Find(Of ComboBox)("coDay").Items)
+            End Using
+        Next
     End Sub
 
     <Fact>
