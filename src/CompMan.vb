@@ -416,11 +416,11 @@ Public Class CompMan
             Dim total As Integer
             If nTot > 0 Then
                 ftot /= nTot
-                Dim rc6 As Integer = MaxDay - nTot
+                Dim nMissed As Integer = MaxDay - nTot
                 ' Averages only the flown days, then credits each missed day with the mean of the
-                ' first rc6 factors. Example with factors 90/60/30, MaxDay 4 and three flown days
+                ' first nMissed factors. Example with factors 90/60/30, MaxDay 4 and three flown days
                 ' averaging 800: 800 * (3 + 1 * 0.9) = 3120.
-                total = RoundToInt(ftot * (nTot + rc6 * fq(rc6)))
+                total = RoundToInt(ftot * (nTot + nMissed * fq(nMissed)))
             Else
                 total = 0
             End If
