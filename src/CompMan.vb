@@ -104,7 +104,6 @@ Public Class CompMan
             Verz = lblCSVFolder.Text
         End If
         Dim di As New DirectoryInfo(Verz)
-        Dim day As Integer
         coDay.Items.Clear()
         ' A CSV folder that is gone reads as one without DAY files.
         For Each fi As FileInfo In If(di.Exists, di.GetFiles("DAY*.csv"), New FileInfo() {}).OrderBy(Function(f) f.Name)
@@ -113,7 +112,6 @@ Public Class CompMan
             ' coDay shows and callers read back with CInt.
             Dim z = fi.Name.LastIndexOf("."c)
             Dim v = fi.Name.Substring(3, z - 3)
-            day = CInt(v)
             coDay.Items.Add(v)
         Next
         If coDay.Items.Count > 0 Then
@@ -128,8 +126,7 @@ Public Class CompMan
     ''' "90/60/30" gives 0.9, 0.6, 0.3. CDbl follows the current culture.
     ''' </summary>
     Private Sub CreateFaLi()
-        Dim v = txtFactors.Text
-        Dim aa() As String = v.Split("/"c)
+        Dim aa() As String = txtFactors.Text.Split("/"c)
         ReDim FaLi(0 To aa.Length - 1)
         For i = 0 To aa.Length - 1
             FaLi(i) = CDbl(aa(i)) / 100
@@ -288,10 +285,6 @@ Public Class CompMan
             .Columns(7).DefaultCellStyle.Format = "0.0 km"
             .Columns(9).DefaultCellStyle.Format = "0.0 km/h"
             .AutoResizeColumns()
-            Dim wi As Integer = 0
-            For j = 1 To .Columns.Count - 1
-                wi += .Columns(j).Width
-            Next
         End With
     End Sub
 
@@ -375,15 +368,13 @@ Public Class CompMan
     ''' </summary>
     Private Function fq(ByVal mi As Integer) As Double
         If mi = 0 Then Return 0
-        Dim f As Double = 0
         Dim ft As Double = 0
         For j = 0 To mi - 1
             If j < FaLi.Length Then
                 ft += FaLi(j)
             End If
         Next
-        f = ft / mi
-        Return f
+        Return ft / mi
     End Function
 
     ''' <summary>
@@ -481,8 +472,7 @@ Public Class CompMan
     End Sub
 
     Private Function GetMaxDay() As Integer
-        Dim MaxDay = CInt(coDay.SelectedItem)
-        Return MaxDay
+        Return CInt(coDay.SelectedItem)
     End Function
 
     Private Function GetCounted() As Integer
@@ -648,8 +638,7 @@ Public Class CompMan
             Select Case i
                 Case 6
                     If IsNumeric(d(i)) Then
-                        Dim k = CDbl(d(i))
-                        d(i) = k.ToString("0.0 km")
+                        d(i) = CDbl(d(i)).ToString("0.0 km")
                     End If
                 Case 8
                     If IsNumeric(d(i)) Then
