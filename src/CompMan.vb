@@ -189,7 +189,7 @@ Public Class CompMan
         Dim day = CInt(fi.Name.Substring(3, z - 3))
         Dim spa1 = "Day" & day.ToString("00")
         ' Column name like "Day03". It is added without a type, so the scores are stored as text.
-        Dim col = tot.Columns.Add(spa1)
+        tot.Columns.Add(spa1)
         Using fs As New StreamReader(fi.FullName)
             Dim ln As String = fs.ReadLine                'Skip headline
             While Not fs.EndOfStream
