@@ -453,7 +453,7 @@ Public Class CompMan
             Dim rowsearch As DataRow = tot.Rows.Find(values)
             ' Reset to black first so a day that dropped out of the best list loses its red.
             For d = 1 To maxday
-                row.Cells(d + 4).Style.ForeColor = System.Drawing.Color.Black
+                row.Cells(d + 4).Style.ForeColor = Color.Black
             Next
             RankingList(rowsearch, RaLi)
             Dim nbest As Integer = RoundToInt(maxday * CDbl(txtBestOf.Text) / 100)
@@ -466,7 +466,7 @@ Public Class CompMan
             Next
         Else
             For d = 1 To maxday
-                row.Cells(d + 4).Style.ForeColor = System.Drawing.Color.Black
+                row.Cells(d + 4).Style.ForeColor = Color.Black
             Next
         End If
     End Sub
@@ -736,7 +736,7 @@ Public Class CompMan
                     sw.WriteLine("<td align=""right"">" & h(i) & "</td>")
                 Case Is > 3
                     ' Cells that are not black are the days SetForeColor marked as counted.
-                    If dgvTot.Rows(z).Cells(i + 1).Style.ForeColor = System.Drawing.Color.Black Then
+                    If dgvTot.Rows(z).Cells(i + 1).Style.ForeColor = Color.Black Then
                         sw.WriteLine("<td align=""right"">" & h(i) & "</td>")
                     Else
                         sw.WriteLine("<td bgcolor=""#FFCCCC"" align=""right"">" & h(i) & "</td>")
